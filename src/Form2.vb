@@ -132,7 +132,7 @@ Public Class Form2
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         '***** シミュレーション 2 *****
         Dim BOX(1000) As Integer      'はこの数をカウント（試行１回ごとにクリア）
-        Dim Count(20) As Integer         '空のはこの出現数
+        Dim Count(1000) As Integer       '空のはこの出現数
         Dim My_brush As SolidBrush
         Dim My_color As Color
         Dim im As Integer  '１試行での空いたはこの数をカウントする変数
@@ -256,8 +256,8 @@ Public Class Form2
         For i = 1 To kno
             If cnt(i) > Amax Then Amax = cnt(i)
         Next
-        '縦軸の１単位 Unit
-        Unit = Yl * 0.8 / Amax
+        '縦軸の１単位 Unit (all theoretical values rounding to zero leave no bar to scale)
+        If Amax > 0 Then Unit = Yl * 0.8 / Amax Else Unit = 0
 
         '-----目盛り描画  横軸
         pt1 = New Point(xo, Boxh - yo)

@@ -2,7 +2,8 @@ Public Class Form1
 
     Dim RadioBtn(8) As RadioButton
     ''' <summary>
-    ''' Kept on the form so Button2 uses the observation chosen at the last Button4 press.
+    ''' Kept on the form so Button2 uses the observation chosen at the last Button4 press, or
+    ''' 観測1, which Button1 checks, until Button4 is pressed.
     ''' </summary>
     Dim iObs As Integer
 
@@ -86,6 +87,13 @@ Public Class Form1
 
         '2-事前確率の決定
         '観測数のラジオボタンを作っておく
+        ' The last press's buttons and their fonts are disposed, as Clear only removes them.
+        For Each Rb As RadioButton In RadioBtn
+            If Rb IsNot Nothing Then
+                Rb.Dispose()
+                Rb.Font.Dispose()
+            End If
+        Next
         Panel1.Controls.Clear()
         ' Ave briefly holds the panel height.
         Ave = Panel1.Height
@@ -102,6 +110,7 @@ Public Class Form1
             Panel1.Controls.Add(RadioBtn(j))
         Next j
         RadioBtn(1).Checked() = True
+        iObs = 1
 
         For i = 1 To nEvent
             ' Next(1, 6) yields 1 to 5, never zero, so every event keeps a visible column and
@@ -159,6 +168,7 @@ Public Class Form1
         Next i
 
         '第2水準格子線を描き込む
+        Pen.Dispose()
         Pen = New Pen(Color.Blue, 1)
         Ave = 0
         For i = 1 To nEvent
@@ -190,6 +200,7 @@ Public Class Form1
             ' Each label advances by its column's width so it sits near that column's left edge.
             UX = UX + eProb(i) * UnitX
         Next i
+        Pen.Dispose() : d.Dispose() : B.Dispose() : G.Dispose()
 
     End Sub
 
@@ -265,6 +276,7 @@ Public Class Form1
         Next i
 
         '第2水準格子線を描き込む
+        Pen.Dispose()
         Pen = New Pen(Color.Blue, 1)
         Ave = 0
         For i = 1 To nEvent
@@ -345,6 +357,7 @@ Public Class Form1
             G.DrawString(Lg, d, B, UX, UY)
             UX = UX + eProb(i) * UnitX
         Next i
+        Pen.Dispose() : d.Dispose() : B.Dispose() : G.Dispose()
 
     End Sub
 
@@ -445,6 +458,7 @@ Public Class Form1
         UX = xo
         UY = 20
         G.DrawString(Lg, d, B, UX, UY)
+        Pen.Dispose() : d.Dispose() : B.Dispose() : G.Dispose()
 
     End Sub
 

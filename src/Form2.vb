@@ -38,6 +38,7 @@ Public Class Form2
 
         ' More than 100 boxes leaves without drawing, matching the limit on the label.
         If Nbox > 100 Then
+            sboxw.Dispose()
             Exit Sub
         End If
 
@@ -113,6 +114,7 @@ Public Class Form2
                 Next
             End If
         Next
+        My_pen.Dispose() : My_brush.Dispose() : sboxw.Dispose()
     End Sub
 
     Private Sub TextBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.Click, TextBox2.Click, TextBox3.Click
@@ -266,6 +268,7 @@ Public Class Form2
 
         '横軸計数文字
         gx0 = Boxh - (yo - 10)
+        My_brush.Dispose()
         My_brush = New SolidBrush(Color.Black)
         For i = 0 To kno
             ' In these labels gy0 is the horizontal position and gx0 the vertical one, as the
@@ -315,6 +318,7 @@ Public Class Form2
         gx0 = Boxh - (yo + Yl)
         s = "赤：理論値　　青：実験値"
         sboxw.DrawString(s, My_font, My_brush, gy0, gx0)
+        My_pen.Dispose() : My_brush.Dispose() : My_font.Dispose() : sboxw.Dispose()
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click

@@ -21,12 +21,16 @@ Module Module1
     ' x1, y1 is the lower-left corner and x2, y2 the upper-right one.
     Public Sub StickBox(ByVal G As Graphics, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer, ByVal C As Color)
         '枠を描く
-        G.DrawRectangle(New Pen(C, 1), x1, y2, x2 - x1, y1 - y2)
+        Using P As New Pen(C, 1)
+            G.DrawRectangle(P, x1, y2, x2 - x1, y1 - y2)
+        End Using
     End Sub
 
     Public Sub StickGraph(ByVal G As Graphics, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer, ByVal C As Color)
         '塗りつぶす
-        G.FillRectangle(New SolidBrush(C), x1, y2, x2 - x1, y1 - y2)
+        Using B As New SolidBrush(C)
+            G.FillRectangle(B, x1, y2, x2 - x1, y1 - y2)
+        End Using
     End Sub
 
 End Module

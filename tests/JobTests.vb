@@ -128,17 +128,27 @@ Public Class JobTests
 
     <Fact>
     Public Sub PosteriorBarsFollowTheChosenObservation()
-        Dim f As Form1 = ShowSecondObservation()
+        ' Compared straight after the priors are set, the bars follow 観測1, which Button1 checks.
+        Dim f As Form1 = Open(Of Form1)(frm4.Button1)
+        f.Button1.PerformClick()
+        f.Button2.PerformClick()
+        AssertBars(f, 1)
+        Check(f, "観測2")
+        f.Button4.PerformClick()
         Check(f, "観測1")
         f.Button2.PerformClick()
+        AssertBars(f, 2)
+    End Sub
+
+    Private Shared Sub AssertBars(ByVal f As Form1, ByVal obs As Integer)
         ' Read below the legend, which a bar taller than the box passes under.
         Dim b As Bitmap = Screen(f.PictureBox2)
         b = b.Clone(New Rectangle(0, 40, b.Width, b.Height - 40), b.PixelFormat)
-        Dim total As Double = Enumerable.Range(1, nEvent).Sum(Function(i) eProb(i) * obsProb(i, 2))
+        Dim total As Double = Enumerable.Range(1, nEvent).Sum(Function(i) eProb(i) * obsProb(i, obs))
         For i As Integer = 1 To nEvent
             Dim x As Integer = CInt(xo + (i - 1) * UnitX)
             Dim prior As Double = Math.Min(eProb(i) * UnitY, Boxh - yo - 40)
-            Dim posterior As Double = Math.Min(eProb(i) * obsProb(i, 2) / total * UnitY, Boxh - yo - 40)
+            Dim posterior As Double = Math.Min(eProb(i) * obsProb(i, obs) / total * UnitY, Boxh - yo - 40)
             Assert.InRange(Column(b, x + 2, Color.Blue), prior - 1, prior + 1)
             Assert.InRange(Column(b, x + 12, Color.Red), posterior - 1, posterior + 1)
         Next

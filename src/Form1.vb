@@ -38,13 +38,13 @@ Public Class Form1
         Dim Ave As Double
 
         Dim G As Graphics
-        With CObj(PictureBox1)
+        With PictureBox1
             ' Drawing through CreateGraphics is not kept; a repaint of the box clears it until the
             ' button is pressed again.
-            G = .creategraphics
-            G.Clear(.backcolor)
-            Boxh = .height
-            Boxw = .width
+            G = .CreateGraphics
+            G.Clear(.BackColor)
+            Boxh = .Height
+            Boxw = .Width
         End With
 
         Dim UX, UY As Integer
@@ -109,7 +109,7 @@ Public Class Form1
             RadioBtn(j).TextAlign = ContentAlignment.TopCenter
             Panel1.Controls.Add(RadioBtn(j))
         Next j
-        RadioBtn(1).Checked() = True
+        RadioBtn(1).Checked = True
         iObs = 1
 
         For i = 1 To nEvent
@@ -212,11 +212,11 @@ Public Class Form1
         Dim Ave As Double
 
         Dim G As Graphics
-        With CObj(PictureBox1)
-            G = .creategraphics
-            G.Clear(.backcolor)
-            Boxh = .height       '枠の高さ
-            Boxw = .width        '枠の幅
+        With PictureBox1
+            G = .CreateGraphics
+            G.Clear(.BackColor)
+            Boxh = .Height       '枠の高さ
+            Boxw = .Width        '枠の幅
         End With
         Dim UX, UY As Integer
 
@@ -367,10 +367,10 @@ Public Class Form1
         Dim Total As Double
 
         Dim G As Graphics
-        With CObj(PictureBox2)
-            G = .creategraphics
-            Boxh = .height
-            Boxw = .width
+        With PictureBox2
+            G = .CreateGraphics
+            Boxh = .Height
+            Boxw = .Width
         End With
 
         Dim UX, UY As Integer

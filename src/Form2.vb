@@ -30,8 +30,7 @@ Public Class Form2
         Dim pt1, pt2 As Point
         Dim My_gra As Graphics
         Dim gx, gy, BOXno, nn, sno, dot, px, py, i, j, k As Integer
-        Dim sbox As Object = PictureBox1
-        Dim sboxw As Graphics = sbox.creategraphics
+        Dim sboxw As Graphics = PictureBox1.CreateGraphics
         Nbox = CInt(TextBox1.Text)
         Nball = CInt(TextBox2.Text)
         Ntrial = CInt(TextBox3.Text)
@@ -43,13 +42,13 @@ Public Class Form2
         End If
 
         'ピクチャボックス内を白にする
-        sboxw.Clear(sbox.backcolor)
+        sboxw.Clear(PictureBox1.BackColor)
 
         '●表示高さの設定
 
         ' original sizeに比例
-        Boxh = sbox.Height
-        Boxw = sbox.Width
+        Boxh = PictureBox1.Height
+        Boxw = PictureBox1.Width
         xo = Boxw * 0.05
         yo = Boxh * 0.2
         Xl = Boxw * 0.9  '横軸の幅
@@ -149,8 +148,7 @@ Public Class Form2
         Dim dp, dp1, z, Amax As Double
         Dim cnt(20) As Double
         Dim Ddata As Integer
-        Dim sbox As Object = PictureBox2
-        Dim sboxw As Graphics = sbox.creategraphics
+        Dim sboxw As Graphics = PictureBox2.CreateGraphics
         '---------- 棒グラフの BOX枠線を準備する
         My_pen = New Pen(Color.Black, 1)
         Nbox = CInt(TextBox1.Text)
@@ -159,10 +157,10 @@ Public Class Form2
 
 
         'グラフの描画をクリア
-        sboxw.Clear(sbox.backcolor)
+        sboxw.Clear(PictureBox2.BackColor)
         '●表示高さの設定
-        Boxh = sbox.Height  '表示高さ
-        Boxw = sbox.Width '表示幅
+        Boxh = PictureBox2.Height  '表示高さ
+        Boxw = PictureBox2.Width '表示幅
         xo = Boxw * 0.4
         yo = Boxh * 0.3
         Xl = Boxw * 0.5

@@ -95,14 +95,12 @@ Public Class Form1
             End If
         Next
         Panel1.Controls.Clear()
-        ' Ave briefly holds the panel height.
-        Ave = Panel1.Height
         For j = 1 To nObs
             RadioBtn(j) = New RadioButton
             RadioBtn(j).BackColor = Color.Pink
             RadioBtn(j).Size = New System.Drawing.Size(80, 20)
             ' Buttons stack upward from the panel bottom, 30 pixels apart.
-            RadioBtn(j).Location = New System.Drawing.Point(10, Ave - 30 * j)
+            RadioBtn(j).Location = New System.Drawing.Point(10, Panel1.Height - 30 * j)
             RadioBtn(j).Tag = (i - 1) * nObs + j
             RadioBtn(j).Font = New Font("MS UI Gothic", 12, FontStyle.Bold)
             RadioBtn(j).Text = "観測" & j
@@ -132,22 +130,20 @@ Public Class Form1
         'ボックス描画処理
         Dim StartX, EndX, StartY, EndY As Integer       'ボックスの座標
 
-        ' The four values are x and y of the lower-left corner, then x and y of the upper-right
-        ' corner, whatever the names say.
         StartX = xo
-        EndX = Boxh - yo
-        StartY = xo + Xl
+        StartY = Boxh - yo
+        EndX = xo + Xl
         EndY = Boxh - (yo + Yl)
-        StickBox(G, StartX, EndX, StartY, EndY, Color.Black)
+        StickBox(G, StartX, StartY, EndX, EndY, Color.Black)
 
         'イベントの境界線を描き込む
         Ave = 0
         Dim Pen As New Pen(Color.Black, 1)
         For i = 1 To nEvent
             Ave += eProb(i) * UnitX
-            EndP = New Point(xo + Ave, Boxh - yo)
-            StartP = New Point(xo + Ave, Boxh - (yo + Yl))
-            G.DrawLine(Pen, EndP, StartP)
+            StartP = New Point(xo + Ave, Boxh - yo)
+            EndP = New Point(xo + Ave, Boxh - (yo + Yl))
+            G.DrawLine(Pen, StartP, EndP)
         Next i
 
         '第二水準確率配列に乱数データいれる
@@ -260,19 +256,19 @@ Public Class Form1
 
         'ボックス描画処理
         StartX = xo
-        EndX = Boxh - yo
-        StartY = xo + Xl
+        StartY = Boxh - yo
+        EndX = xo + Xl
         EndY = Boxh - (yo + Yl)
-        StickBox(G, StartX, EndX, StartY, EndY, Color.Black)
+        StickBox(G, StartX, StartY, EndX, EndY, Color.Black)
 
         'イベントの境界線を描き込む
         EventW = 0
         Pen = New Pen(Color.Black, 1)
         For i = 1 To nEvent
             EventW += eProb(i) * UnitX
-            EndP = New Point(xo + EventW, Boxh - yo)
-            StartP = New Point(xo + EventW, Boxh - (yo + Yl))
-            G.DrawLine(Pen, EndP, StartP)
+            StartP = New Point(xo + EventW, Boxh - yo)
+            EndP = New Point(xo + EventW, Boxh - (yo + Yl))
+            G.DrawLine(Pen, StartP, EndP)
         Next i
 
         '第2水準格子線を描き込む
@@ -430,23 +426,23 @@ Public Class Form1
 
         For i = 1 To nEvent
             StartX = xo + (i - 1) * UnitX
-            EndY = Boxh - yo
+            StartY = Boxh - yo
             EndX = StartX + 5
-            StartY = Boxh - (yo + eProb(i) * UnitY)
+            EndY = Boxh - (yo + eProb(i) * UnitY)
 
             PColor = Color.Blue
 
             ' Blue prior bar at the column position, red posterior bar 10 pixels to its right.
-            StickGraph(G, StartX, EndY, EndX, StartY, PColor)
+            StickGraph(G, StartX, StartY, EndX, EndY, PColor)
             '事前確率
             StartX = StartX + 10
-            EndY = Boxh - yo
+            StartY = Boxh - yo
             EndX = StartX + 5
             ' Posterior from the theorem, prior times likelihood over Total; e.g. priors 0.5, 0.5
             ' with likelihoods 0.2, 0.6 give Total 0.4 and posteriors 0.25, 0.75.
-            StartY = Boxh - (yo + eProb(i) * obsProb(i, iObs) / Total * UnitY)
+            EndY = Boxh - (yo + eProb(i) * obsProb(i, iObs) / Total * UnitY)
             PColor = Color.Red
-            StickGraph(G, StartX, EndY, EndX, StartY, PColor)
+            StickGraph(G, StartX, StartY, EndX, EndY, PColor)
 
             Lg = "E" & i
             UX = xo + (i - 1) * UnitX - 5

@@ -265,20 +265,18 @@ Public Class Form2
         sboxw.DrawLine(My_pen, pt1, pt2)
 
         '横軸計数文字
-        gx0 = Boxh - (yo - 10)
+        gy0 = Boxh - (yo - 10)
         My_brush.Dispose()
         My_brush = New SolidBrush(Color.Black)
         For i = 0 To kno
-            ' In these labels gy0 is the horizontal position and gx0 the vertical one, as the
-            ' DrawString argument order shows.
-            gy0 = xo + dx * i + 15
+            gx0 = xo + dx * i + 15
             s = CStr(i)
-            sboxw.DrawString(s, My_font, My_brush, gy0, gx0)
+            sboxw.DrawString(s, My_font, My_brush, gx0, gy0)
         Next i
-        gy0 = xo + Xl - 20
-        gx0 = Boxh - (yo - 30)
+        gx0 = xo + Xl - 20
+        gy0 = Boxh - (yo - 30)
         s = "空箱数"
-        sboxw.DrawString(s, My_font, My_brush, gy0, gx0)
+        sboxw.DrawString(s, My_font, My_brush, gx0, gy0)
 
         '--------- 縦軸
         pt1 = New Point(xo, Boxh - yo)
@@ -286,10 +284,10 @@ Public Class Form2
         sboxw.DrawLine(My_pen, pt1, pt2)
 
         '縦軸計数文字
-        gx0 = Boxh - (yo + Yl + 30)
-        gy0 = xo - 20
+        gy0 = Boxh - (yo + Yl + 30)
+        gx0 = xo - 20
         s = "出現確率"
-        sboxw.DrawString(s, My_font, My_brush, gy0, gx0)
+        sboxw.DrawString(s, My_font, My_brush, gx0, gy0)
 
         'グラフ棒の描画
         For i = 0 To kno
@@ -312,10 +310,10 @@ Public Class Form2
             StickGraph(sboxw, gx, gy, nn, sno, My_color)
         Next
 
-        gy0 = xo + Xl / 2
-        gx0 = Boxh - (yo + Yl)
+        gx0 = xo + Xl / 2
+        gy0 = Boxh - (yo + Yl)
         s = "赤：理論値　　青：実験値"
-        sboxw.DrawString(s, My_font, My_brush, gy0, gx0)
+        sboxw.DrawString(s, My_font, My_brush, gx0, gy0)
         My_pen.Dispose() : My_brush.Dispose() : My_font.Dispose() : sboxw.Dispose()
     End Sub
 

@@ -226,7 +226,6 @@ Public Class Form1
         Dim StartX, EndX, StartY, EndY As Integer       'ボックスの座標
         Dim EventW As Double
 
-        Dim nPen As Integer
         Dim ObsColor As Color
 
         '選択観測事象ボタン処理

@@ -14,7 +14,6 @@ Public Class Form2
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         '***** グラフを描く *****
-        Dim Colo As Color
         Dim Nball As Integer 'ボールの数
         Dim Nbox As Integer 'はこの数
         Dim Ntrial As Integer '試行回数
@@ -22,14 +21,10 @@ Public Class Form2
         'はこの初期化
         Dim BOX(300) As Integer  '実験値
         Dim My_brush As SolidBrush
-        Dim My_color As Color
         Dim My_pen As Pen
-        Dim gx0, gy0 As Double
         Dim gpx, gpy As Double
-        Dim My_font As Font
         Dim pt1, pt2 As Point
-        Dim My_gra As Graphics
-        Dim gx, gy, BOXno, nn, sno, dot, px, py, i, j, k As Integer
+        Dim BOXno, px, py, i, j, k As Integer
         Dim sboxw As Graphics = PictureBox1.CreateGraphics
         Nbox = CInt(TextBox1.Text)
         Nball = CInt(TextBox2.Text)
@@ -140,11 +135,9 @@ Public Class Form2
         Dim My_pen As Pen
         Dim dx As Double
         Dim gx0, gy0 As Integer
-        Dim gpx, gpy As Double
         Dim My_font As Font
         Dim pt1, pt2 As Point
-        Dim My_gra As Graphics
-        Dim gx, gy, kno, nn, sno, dot, px, py, i, j, Nbox, Nball, Ntrial, dd As Integer
+        Dim gx, gy, kno, nn, sno, i, Nbox, Nball, Ntrial As Integer
         Dim dp, dp1, z, Amax As Double
         Dim cnt(20) As Double
         Dim Ddata As Integer
